@@ -27,6 +27,12 @@ Public Class frmWarranty
         ToolTip1.SetToolTip(btnCustomer, "Open Customer Register")
     End Sub
 
+    Private Sub btnCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCustomer.Click
+        ' The number is passed before Show so the Customer form opens with it.
+        frmCustomer.phoneNum = txtPhone.Text
+        frmCustomer.Show()
+    End Sub
+
     ' This function will add new record to database
     Private Function AddRecord() As UInteger
         Dim warrantyID As UInteger
