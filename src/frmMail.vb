@@ -24,7 +24,7 @@ Public Class frmMail
     End Sub
 
     ''' <summary>
-    ''' Returns False on any exception without showing a message. Subject and body are read from the
+    ''' Returns False on any exception after showing its message. Subject and body are read from the
     ''' text boxes here.
     ''' </summary>
     Private Function SendEmail(ByVal EmailAdd As String) As Boolean
@@ -53,9 +53,11 @@ Public Class frmMail
 
 
         Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             Mail.Dispose()
+            SmtpMail.Dispose()
         End Try
     End Function
 
@@ -89,7 +91,7 @@ Public Class frmMail
             MessageBox.Show("Email has sent successfully.", "Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Cursor = Cursors.Default
         Else
-            ' A failed send shows nothing; only the cursor is restored.
+            ' SendEmail has shown why the send failed; only the cursor is restored.
             Me.Cursor = Cursors.Default
         End If
     End Sub

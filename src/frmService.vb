@@ -283,7 +283,7 @@ Public Class frmService
 
         serID = Trim(txtFindID.Text)
 
-        If serID.Length < 1 Then
+        If serID.Length < 1 OrElse Not UInteger.TryParse(serID, Nothing) Then
             MessageBox.Show("Please enter a Service ID to find any record.", "Required value", MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtFindID.Focus()
         Else

@@ -285,13 +285,13 @@ Public Class frmWarranty
 
         FindID = Trim(txtFindID.Text)
 
-        If FindID.Length < 1 Then
+        If FindID.Length < 1 OrElse Not UInteger.TryParse(FindID, Nothing) Then
             MessageBox.Show("Please enter a Warranty ID to find any record.", "Required value", _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtFindID.Focus()
         Else
-            ' FindID is text and is converted to UInteger when passed, so only a whole
-            ' non-negative number fits.
+            ' FindID is text and is converted to UInteger when passed; the check above lets only a
+            ' whole non-negative number through.
             FindRecord(FindID)
         End If
     End Sub

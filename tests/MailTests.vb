@@ -66,6 +66,9 @@ Public Class MailTests
                 mail.txtMessage.Text = ""
                 Assert.Equal({"Required Value: Sorry, Message cannot be blank."}, Click(mail.btnSend))
                 mail.txtMessage.Text = "Text"
+                mail.txtTo.Text = "owner53"
+                Assert.StartsWith("Error: Error: ", Assert.Single(Click(mail.btnSend)))
+                mail.txtTo.Text = "owner53@localhost"
                 Dim settings = Global.Service_Follow_Up_Lite.My.MySettings.Default
                 Try
                     settings.SMTP = ""

@@ -67,6 +67,8 @@ Public Class ServiceTests
                 Assert.Equal({"Required Data: You must have to select a record to update."}, Click(service.btnUpdate))
                 service.txtFindID.Text = "999999"
                 Assert.Equal({"Not Found: Sorry, no Service record has found in database."}, Click(service.btnFind))
+                service.txtFindID.Text = "12a"
+                Assert.Equal({"Required value: Please enter a Service ID to find any record."}, Click(service.btnFind))
             End Sub)
     End Sub
 
@@ -115,6 +117,8 @@ Public Class ServiceTests
 
                 warranty.txtFindID.Text = "999999"
                 Assert.Equal({"No record found: Sorry, no Warranty record has found in database."}, Click(warranty.btnFind))
+                warranty.txtFindID.Text = "-1"
+                Assert.Equal({"Required value: Please enter a Warranty ID to find any record."}, PressEnter(warranty.txtFindID))
             End Sub)
     End Sub
 
