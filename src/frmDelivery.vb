@@ -7,7 +7,7 @@ Imports System.Data.OleDb
 Public Class frmDelivery
 
     ''' <summary>
-    ''' Expected to be "Service" or "Warranty". FindRecord and UpdateRecorod do nothing for any
+    ''' Expected to be "Service" or "Warranty". FindRecord and UpdateRecord do nothing for any
     ''' other value.
     ''' </summary>
     Public deliveryType As String
@@ -86,7 +86,7 @@ Public Class frmDelivery
     ''' Returns True whenever the command runs without an exception, even if no row matched. An
     ''' unknown Type returns the default False.
     ''' </summary>
-    Private Function UpdateRecorod(ByVal ID As UInt32, ByVal Type As String) As Boolean
+    Private Function UpdateRecord(ByVal ID As UInt32, ByVal Type As String) As Boolean
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
         Dim SQL As String
@@ -131,8 +131,8 @@ Public Class frmDelivery
 
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
-        ' Errors are shown inside UpdateRecorod, so only success is reported here.
-        If UpdateRecorod(recordID, deliveryType) Then
+        ' Errors are shown inside UpdateRecord, so only success is reported here.
+        If UpdateRecord(recordID, deliveryType) Then
             MessageBox.Show("Data has updated successfully.", "Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub

@@ -154,7 +154,7 @@ Public Class frmService
     ''' Update a service record
     ''' </summary>
     ''' <returns>Return true if successfully updated otherwise return false</returns>
-    Private Function UpdateRecorod() As Boolean
+    Private Function UpdateRecord() As Boolean
         Dim connection As New OleDbConnection
         Dim command As New OleDbCommand
         Dim queryString As String
@@ -221,7 +221,7 @@ Public Class frmService
             Exit Sub
         End If
 
-        If UpdateRecorod() Then
+        If UpdateRecord() Then
             MessageBox.Show("Data has updated successfully.", "Successful", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub

@@ -305,7 +305,7 @@ Public Class frmWarranty
     End Sub
 
     ' This function will update record
-    Private Function UpdateRecorod() As Boolean
+    Private Function UpdateRecord() As Boolean
         Dim isDone As Boolean
 
         Dim conn As New OleDbConnection
@@ -379,7 +379,7 @@ Public Class frmWarranty
             Exit Sub
         End If
 
-        If UpdateRecorod() = True Then
+        If UpdateRecord() = True Then
             MessageBox.Show("Data has updated successfully.", "Successful", _
                            MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -498,12 +498,11 @@ Public Class frmWarranty
         End If
 
         ' We need an XML file to read data from report for currect ID
-        Dim xmlNotFound As Boolean
-        ' CreateXMLData returns True when the XML file was written, so despite its name
-        ' xmlNotFound is True on success and the receipt opens only then.
-        xmlNotFound = CreateXMLData(txtWarID.Text)
+        Dim xmlCreated As Boolean
+        ' CreateXMLData returns True when the XML file was written, and the receipt opens only then.
+        xmlCreated = CreateXMLData(txtWarID.Text)
 
-        If xmlNotFound = True Then
+        If xmlCreated = True Then
             ' reportType is set before Show so the receipt form knows which report to build.
             frmReceipt.reportType = "Warranty"
             frmReceipt.Show()
