@@ -510,9 +510,8 @@ Public Class frmWarranty
     End Sub
 
     Private Sub txtFindID_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFindID.KeyPress
-        ' 13 is the Enter key, so pressing Enter in the Find box runs the same search as the Find
-        ' button.
-        If Asc(e.KeyChar) = 13 Then
+        ' Pressing Enter in the Find box runs the same search as the Find button.
+        If Asc(e.KeyChar) = Keys.Enter Then
             btnFind_Click()
         End If
     End Sub
