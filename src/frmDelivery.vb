@@ -104,7 +104,7 @@ Public Class frmDelivery
         ' Save input from the text boxes into the database
         With CMD.Parameters
             .AddWithValue("@solution", Trim(txtSolution.Text))
-            .AddWithValue("@delivery", cbDeliver.Checked)
+            .AddWithValue("@delivered", cbDeliver.Checked)
             .AddWithValue("@id", ID)
         End With
 
@@ -145,7 +145,6 @@ Public Class frmDelivery
         Dim CN As OleDbConnection = New OleDbConnection
         Dim CMD As OleDbCommand = New OleDbCommand
         Dim SQL As String
-        Dim Solution As String
 
         If Type = "Service" Then
             SQL = "SELECT Solution FROM Service WHERE ID = @id;"
@@ -165,8 +164,7 @@ Public Class frmDelivery
 
             ' The query runs again to fetch the value once it is known not to be NULL.
             If CMD.ExecuteScalar() IsNot DBNull.Value Then
-                Solution = CMD.ExecuteScalar()
-                Return Solution
+                Return CMD.ExecuteScalar()
             Else
                 Return Nothing
             End If

@@ -462,7 +462,7 @@ Public Class frmWarranty
 
         Dim sql As String
 
-        sql = ("SELECT * FROM Warranty WHERE ID = @warid;")
+        sql = "SELECT * FROM Warranty WHERE ID = @warid;"
         cmd.Parameters.AddWithValue("@warid", ID)
 
         conn.ConnectionString = ConnectionString()
